@@ -17,7 +17,7 @@ Partial Public Class Profile
     End Sub
 
     Protected Sub btn_EditProfile_Click(sender As Object, e As EventArgs) Handles btn_EditProfile.Click
-
+        Response.Redirect("ProfileEdit.aspx")
     End Sub
 
     Protected Sub btn_profile_Click(sender As Object, e As EventArgs) Handles btn_profile.Click
