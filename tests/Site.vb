@@ -21,7 +21,6 @@ Public Class Site
             Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(Root, relative)))
             IO.File.Copy(file, Path.Combine(Root, relative))
         Next
-        Directory.CreateDirectory(Path.Combine(Root, "Pictures"))
         server = Process.Start("bash", {Path.Combine(repo, "start"), Root, "8090"})
         Dim browser As New Browser()
         For attempt = 1 To 90
@@ -54,13 +53,13 @@ Public Class Browser
     Public Property Location As Uri
     Public Property ContentType As String
 
-    Public Function Open(path As String) As String
-        Return Receive(client.GetAsync(path).Result)
-    End Function
+    Public Sub Open(path As String)
+        Receive(client.GetAsync(path).Result)
+    End Sub
 
     ''' <summary>Clicks a submit button with the form's current values, some of them changed.</summary>
-    Public Function Click(button As String, Optional changes As Dictionary(Of String, String) = Nothing,
-                          Optional upload As String = Nothing, Optional picture As Byte() = Nothing) As String
+    Public Sub Click(button As String, Optional changes As Dictionary(Of String, String) = Nothing,
+                     Optional upload As String = Nothing, Optional picture As Byte() = Nothing)
         Dim form As New MultipartFormDataContent()
         Dim values = Fields()
         values(button) = "x"
@@ -73,8 +72,8 @@ Public Class Browser
             form.Add(New StringContent(value.Value), value.Key)
         Next
         If upload IsNot Nothing Then form.Add(New ByteArrayContent(picture), upload, Guid.NewGuid().ToString("N") & ".jpg")
-        Return Receive(client.PostAsync(Location, form).Result)
-    End Function
+        Receive(client.PostAsync(Location, form).Result)
+    End Sub
 
     Public Sub SignIn(user As String, password As String)
         Open("Login.aspx")
@@ -104,11 +103,10 @@ Public Class Browser
         Return client.GetByteArrayAsync(path).Result
     End Function
 
-    Private Function Receive(response As HttpResponseMessage) As String
+    Private Sub Receive(response As HttpResponseMessage)
         Location = response.RequestMessage.RequestUri
         ContentType = response.Content.Headers.ContentType?.MediaType
         Page = response.Content.ReadAsStringAsync().Result
         If response.StatusCode <> HttpStatusCode.OK Then Throw New HttpRequestException($"{response.StatusCode} at {Location}: {Page}")
-        Return Page
-    End Function
+    End Sub
 End Class
