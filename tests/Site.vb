@@ -27,7 +27,8 @@ Public Class Site
             Try
                 browser.Open("Login.aspx")
                 Return
-            Catch ex As AggregateException
+            Catch ex As Exception When TypeOf ex Is AggregateException OrElse TypeOf ex Is HttpRequestException
+                ' Refused until nginx listens, then 502 until fastcgi-mono-server4 does.
                 Threading.Thread.Sleep(2000)
             End Try
         Next
