@@ -16,7 +16,9 @@ Public Class CarADD
             If pictureFileName.Length = 0 OrElse Not picturePath.StartsWith(folderPrefix, StringComparison.OrdinalIgnoreCase) Then
                 Return
             End If
-            FUImage.SaveAs(picturePath)
+            ' A GUID in front keeps the upload from overwriting another car's picture of the same name.
+            pictureFileName = Guid.NewGuid().ToString("N") & "_" & pictureFileName
+            FUImage.SaveAs(Path.Combine(pictureFolder, pictureFileName))
 
         End If
         Dim myConnection As New OleDbConnection(ConfigurationManager.ConnectionStrings("MercedesConnectionString").ConnectionString)
@@ -31,7 +33,11 @@ Public Class CarADD
         myCommand.Parameters.AddWithValue("@f6", tbxCarInfoURL.Text)
         myCommand.Parameters.AddWithValue("@f7", Membership.GetUser(User.Identity.Name).ProviderUserKey)
         myConnection.Open()
-        myCommand.ExecuteNonQuery()
+        Try
+            myCommand.ExecuteNonQuery()
+        Finally
+            myConnection.Close()
+        End Try
         Response.Redirect("CarList.aspx")
     End Sub
 End Class

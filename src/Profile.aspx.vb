@@ -22,7 +22,7 @@ Partial Public Class Profile
 
     Protected Sub btn_profile_Click(sender As Object, e As EventArgs) Handles btn_profile.Click
         ' Opens the member's own profile, where Page_Load then shows the Edit button.
-        Response.Redirect("Profile.aspx?Username=" & User.Identity.Name)
+        Response.Redirect("Profile.aspx?Username=" & Server.UrlEncode(User.Identity.Name))
     End Sub
     
 End Class

@@ -46,6 +46,8 @@ Partial Public Class ProfileEdit
                     ddlFColour.SelectedValue = CStr(myreader("FavouriteColour"))
                 End If
             End If
+            myreader.Close()
+            con.Close()
         End If
     End Sub
 
@@ -67,9 +69,9 @@ Partial Public Class ProfileEdit
         ' UserImage is set only when a file came with this save, so any existing picture is kept
         ' otherwise.
         If FUPicture.HasFile Then
-            Sql = "UPDATE UserProfile SET Email=@f1,Title=@f2,FirstName=@f3,LastName=@f4,DOB=@f5,AboutMe=@f6,RegistrationDate=@f7,FavouriteColour=@f8,Gender=@f9,UserImage=@f10 WHERE Username=@f11 "
+            Sql = "UPDATE UserProfile SET Email=@f1,Title=@f2,FirstName=@f3,LastName=@f4,DOB=@f5,AboutMe=@f6,RegistrationDate=IIF(RegistrationDate IS NULL,@f7,RegistrationDate),FavouriteColour=@f8,Gender=@f9,UserImage=@f10 WHERE Username=@f11 "
         Else
-            Sql = "UPDATE UserProfile SET Email=@f1,Title=@f2,FirstName=@f3,LastName=@f4,DOB=@f5,AboutMe=@f6,RegistrationDate=@f7,FavouriteColour=@f8,Gender=@f9 WHERE Username=@f11 "
+            Sql = "UPDATE UserProfile SET Email=@f1,Title=@f2,FirstName=@f3,LastName=@f4,DOB=@f5,AboutMe=@f6,RegistrationDate=IIF(RegistrationDate IS NULL,@f7,RegistrationDate),FavouriteColour=@f8,Gender=@f9 WHERE Username=@f11 "
         End If
 
         Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings("MercedesConnectionString").ConnectionString)
@@ -83,7 +85,7 @@ Partial Public Class ProfileEdit
         cmd.Parameters.AddWithValue("@f4", tbxLname.Text)
         cmd.Parameters.AddWithValue("@f5", tbxDOB.Text)
         cmd.Parameters.AddWithValue("@f6", tbAboutMe.Text)
-        ' Written as day-first text on every save.
+        ' Written as day-first text, only where the row has no registration date yet.
         cmd.Parameters.AddWithValue("@f7", Now.Date.ToString("dd/MM/yyyy"))
         cmd.Parameters.AddWithValue("@f8", ddlFColour.SelectedValue)
         cmd.Parameters.AddWithValue("@f9", ddlgender.SelectedValue)
@@ -94,12 +96,15 @@ Partial Public Class ProfileEdit
         End If
         cmd.Parameters.AddWithValue("@11", User.Identity.Name)
 
-        cmd.ExecuteNonQuery()
-        cmd.Dispose()
-        con.Close()
-        con.Dispose()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cmd.Dispose()
+            con.Close()
+            con.Dispose()
+        End Try
 
-        Response.Redirect("Profile.aspx?Username=" & User.Identity.Name)
+        Response.Redirect("Profile.aspx?Username=" & Server.UrlEncode(User.Identity.Name))
 
     End Sub
 End Class

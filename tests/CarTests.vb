@@ -25,6 +25,8 @@ Public Class CarTests
     <Fact>
     Public Sub MemberAddsCarWithPictureAndFindsItInTheList()
         Dim id = AddCar("Ponton 180")
+        ' Another upload under the same file name, with other bytes, leaves this picture as it is.
+        Call New CarTests().AddCar("Ponton 220")
         browser.Open("CarInDetail.aspx?ID=" & id)
         Assert.Equal(picture, browser.Bytes(PictureOnPage()))
         browser.Open("Profile.aspx?Username=alice")

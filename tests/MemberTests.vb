@@ -46,6 +46,7 @@ Public Class MemberTests
         Assert.Equal({1, 2, 3}, File.ReadAllBytes(Path.Combine(site.Root, "Pictures", image)))
         Assert.Contains(">Alicia<", browser.Page)
         Assert.Contains(">1991-02-03<", browser.Page)
+        Assert.Contains(">01/08/2026<", browser.Page)
 
         browser.Open("ProfileEdit.aspx")
         browser.Click("btn_saveProfile", New Dictionary(Of String, String) From {{"tbxLname", "Smith"}})

@@ -72,7 +72,7 @@ Public Class Browser
         For Each value In values
             form.Add(New StringContent(value.Value), value.Key)
         Next
-        If upload IsNot Nothing Then form.Add(New ByteArrayContent(picture), upload, Guid.NewGuid().ToString("N") & ".jpg")
+        If upload IsNot Nothing Then form.Add(New ByteArrayContent(picture), upload, "picture.jpg")
         Receive(client.PostAsync(Location, form).Result)
     End Sub
 

@@ -98,6 +98,10 @@ Namespace Global.System.Data.OleDb
             Return row < table.Rows.Count
         End Function
 
+        ''' <summary>The rows were read at once, so there is nothing left open to release.</summary>
+        Public Sub Close()
+        End Sub
+
         Default Public ReadOnly Property Item(name As String) As Object
             Get
                 Return table.Rows(row)(name)
