@@ -94,7 +94,7 @@ Partial Public Class ProfileEdit
             ' to.
             cmd.Parameters.AddWithValue("@f10", "Pictures/" & FileName)
         End If
-        cmd.Parameters.AddWithValue("@11", User.Identity.Name)
+        cmd.Parameters.AddWithValue("@f11", User.Identity.Name)
 
         Try
             cmd.ExecuteNonQuery()
